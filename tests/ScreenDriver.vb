@@ -1,8 +1,6 @@
-Imports System.Reflection
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Opens frmConfigure as the program does, on a settings file and registry left as they were found.</summary>
+''' <summary>Opens frmConfigure as the program does, and leaves the settings file as it was found.</summary>
 Public MustInherit Class ScreenTest
     Implements IDisposable
 

@@ -1,7 +1,3 @@
-Imports Microsoft.Win32
-Imports System.Net.NetworkInformation
-Imports System.Net.Sockets
-
 Public Class frmConfigureTests
     Inherits ScreenTest
 
@@ -57,8 +53,8 @@ Public Class frmConfigureTests
             items("txtOS").Text = "64 Bit"
             Assert.Equal({"Setting successfully saved."}, Click(screen, "btSave"))
             Assert.True(screen.IsDisposed)
+            Assert.Equal({"ts01", "fenbenex", "secret", "CORP", "", "64 Bit", screen.GetMacAddress()}, Saved().ItemArray)
         End Using
-        Assert.Equal({"ts01", "fenbenex", "secret", "CORP", "", "64 Bit", New PocketESConnectConfig.frmConfigure().GetMacAddress()}, Saved().ItemArray)
     End Sub
 
     <Fact>
