@@ -22,11 +22,12 @@ Public Class frmConfigure
             Return
         End If
 
-        WriteSettings()
-        Me.Close()
+        If WriteSettings() Then
+            Me.Close()
+        End If
 
     End Sub
-    Public Sub WriteSettings()
+    Public Function WriteSettings() As Boolean
         Dim dsSettings As DataSet = Nothing
         Dim drSettings As DataRow = Nothing
 
@@ -56,10 +57,12 @@ Public Class frmConfigure
             dsSettings.Tables(0).Rows.Add(drSettings)
             dsSettings.WriteXml("\Application\WMSettings.xml")
             MsgBox("Setting successfully saved.", MsgBoxStyle.Information, Me.Text)
+            Return True
         Catch ex1 As System.Exception
             MsgBox(ex1.Message, MsgBoxStyle.Critical, Me.Text)
+            Return False
         End Try
-    End Sub
+    End Function
     Private Function SetDeviceSetting(ByVal Name As String, ByVal Value As String)
         '===========================================================================
         'The RDP setting is stored in 'HKEY_LOCAL_MACHINE\FenbeNex\RDP'
@@ -97,7 +100,7 @@ Public Class frmConfigure
                 Return ""
             End If
 
-            GetDeviceSetting = Key.GetValue(Name).ToString
+            GetDeviceSetting = Key.GetValue(Name, "").ToString
             Call Key.Close()
         Catch ex As Exception
             Return ""
